@@ -95,11 +95,11 @@ Public Class LogsMainViewer
     End Sub
 
     Private Sub btnConsultasA_Click(sender As Object, e As EventArgs) Handles btnConsultasA.Click
-        Search(RGPD_TipoConsulta.ALvo)
+        Search(RGPD_TipoConsulta.ByEntidade)
     End Sub
 
     Private Sub btnConsultasPor_Click(sender As Object, e As EventArgs) Handles btnConsultasPor.Click
-        Search(RGPD_TipoConsulta.Autor)
+        Search(RGPD_TipoConsulta.ByUtilizador)
     End Sub
 
     Private Sub btnBack_Click(sender As Object, e As EventArgs) Handles btnBack.Click

@@ -54,7 +54,7 @@ Public Class LogsSearcher
             Return
         End If
 
-        consultaType = If(rbConsultasA.Checked, RGPD_TipoConsulta.A, RGPD_TipoConsulta.Por)
+        consultaType = If(rbConsultasA.Checked, RGPD_TipoConsulta.ByEntidade, RGPD_TipoConsulta.ByUtilizador)
 
         Dim logs = _service.GetLogs(consultaType, tpPesquisa, pesquisa)
 

@@ -14,7 +14,7 @@ Public Class LogsViewer
     Private _onSearchEntidade As Action(Of RGPD_LOG_Entidade, RGPD_TipoConsulta)
 
     Private Sub LogsViewer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        dg.SetDataGridViewStyle
+        StylesDefault.SetDataGridViewStyle(dg)
         dg.SelectionMode = DataGridViewSelectionMode.FullColumnSelect
     End Sub
 
