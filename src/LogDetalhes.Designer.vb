@@ -19,26 +19,23 @@ Partial Class LogDetalhes
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.txtDetalhes = New Gizmox.WebGUI.Forms.TextBox()
+        Me.lblDetalhes = New Gizmox.WebGUI.Forms.Label()
         Me.SuspendLayout()
         '
-        'txtDetalhes
+        'lblDetalhes
         '
-        Me.txtDetalhes.BackColor = System.Drawing.Color.White
-        Me.txtDetalhes.Dock = Gizmox.WebGUI.Forms.DockStyle.Fill
-        Me.txtDetalhes.Multiline = True
-        Me.txtDetalhes.Name = "txtDetalhes"
-        Me.txtDetalhes.ReadOnly = True
-        Me.txtDetalhes.ScrollBars = Gizmox.WebGUI.Forms.ScrollBars.Vertical
-        Me.txtDetalhes.TabIndex = 0
+        Me.lblDetalhes.Dock = Gizmox.WebGUI.Forms.DockStyle.Fill
+        Me.lblDetalhes.Font = New System.Drawing.Font("Tahoma", 8.25!)
+        Me.lblDetalhes.Name = "lblDetalhes"
+        Me.lblDetalhes.TabIndex = 0
         '
         'LogDetalhes
         '
-        Me.Controls.Add(Me.txtDetalhes)
+        Me.Controls.Add(Me.lblDetalhes)
         Me.Size = New System.Drawing.Size(600, 330)
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents txtDetalhes As Gizmox.WebGUI.Forms.TextBox
+    Friend WithEvents lblDetalhes As Gizmox.WebGUI.Forms.Label
 
 End Class

@@ -1,4 +1,3 @@
-Imports Gizmox.WebGUI.Forms
 Imports MembershipRolesProfiles.RGPD
 
 ''' <summary>
@@ -6,14 +5,10 @@ Imports MembershipRolesProfiles.RGPD
 ''' </summary>
 Public Class LogDetalhes
 
-    Private Sub LogDetalhes_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        StylesDefault.SetTextBoxStyle(txtDetalhes)
-    End Sub
-
     Public Sub Populate(ByVal log As RGPD_Log)
         ' Every data subject is listed, where the grid shows only the first.
         Dim linhas As New List(Of String) From {
-            "Utilizador: " & If(log.EntidadeUtilizador Is Nothing, "", log.EntidadeUtilizador.ToSimpleString),
+            "Utilizador: " & log.EntidadeUtilizador.ToSimpleString,
             "Data/hora: " & log.Data.ToString("dd-MM-yyyy HH:mm:ss"),
             "IP: " & log.IP,
             "Programa: " & log.Modulo,
@@ -21,7 +16,7 @@ Public Class LogDetalhes
             "",
             "Titulares dos dados:"}
         linhas.AddRange(log.EntidadesTitulares.Select(Function(t) "    " & t.ToSimpleString))
-        txtDetalhes.Text = String.Join(Environment.NewLine, linhas)
+        lblDetalhes.Text = String.Join(Environment.NewLine, linhas)
     End Sub
 
 End Class

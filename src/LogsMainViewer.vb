@@ -145,7 +145,8 @@ Public Class LogsMainViewer
             Return
         End If
 
-        ' The stack is not cleared first, so a popup search stacks on top of the current views.
+        ' A new search starts a new history, like the quick search.
+        Me._stackControls.Clear()
         AddViewer(tipoConsulta, logs)
         CloseSearcherForm()
     End Sub

@@ -64,6 +64,7 @@ Public Class LogsViewer
             ' shows the column image set in Populate.
             Dim index As Integer = dg.Rows.Add(entidade, log.Data.ToString("dd-MM-yyyy HH:mm:ss"), log.IP, log.Modulo, log.Vista)
             dg.Rows(index).Tag = log
+            dg.Rows(index).Cells(colNome.Index).ToolTipText = tt
         Next
 
     End Sub

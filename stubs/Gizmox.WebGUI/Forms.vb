@@ -28,7 +28,7 @@ Namespace Forms
     End Enum
 
     Public Enum FormBorderStyle
-        FixedToolWindow = 6
+        FixedToolWindow = 5
     End Enum
 
     Public Enum FormStartPosition
@@ -162,10 +162,16 @@ Namespace Forms
             RaiseEvent CellClick(Me, New DataGridViewCellEventArgs(e.ColumnIndex, e.RowIndex))
         End Sub
 
-        ' A cell of an image column that holds no value shows the column's image.
+        ' A cell of an image column that holds no value shows the column's image, and values are
+        ' formatted with the cell style's FormatProvider, which Mono's grid leaves out.
         Protected Overrides Sub OnCellFormatting(e As WF.DataGridViewCellFormattingEventArgs)
             Dim column = TryCast(Columns(e.ColumnIndex), DataGridViewImageColumn)
-            If column IsNot Nothing AndAlso e.Value Is Nothing Then e.Value = column.Image
+            If column IsNot Nothing AndAlso e.Value Is Nothing Then
+                e.Value = column.Image
+            ElseIf TypeOf e.Value Is IFormattable AndAlso e.CellStyle.FormatProvider IsNot Nothing Then
+                e.Value = DirectCast(e.Value, IFormattable).ToString(e.CellStyle.Format, e.CellStyle.FormatProvider)
+                e.FormattingApplied = True
+            End If
             MyBase.OnCellFormatting(e)
         End Sub
     End Class
@@ -201,13 +207,21 @@ Namespace Forms
         Public Property LinkColor As Drawing.Color
         Public Property VisitedLinkColor As Drawing.Color
         Public Property LinkBehavior As LinkBehavior
-        Public Property TrackVisitedState As Boolean
         Public Property ClientMode As Boolean
         Public Property Url As String
 
         Public Sub New()
             MyBase.New(New WF.DataGridViewLinkCell())
         End Sub
+
+        Public Property TrackVisitedState As Boolean
+            Get
+                Return DirectCast(CellTemplate, WF.DataGridViewLinkCell).TrackVisitedState
+            End Get
+            Set(value As Boolean)
+                DirectCast(CellTemplate, WF.DataGridViewLinkCell).TrackVisitedState = value
+            End Set
+        End Property
     End Class
 
     Public Class DataGridViewImageColumn
