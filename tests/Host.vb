@@ -108,8 +108,14 @@ Public Class Host
                     dialog.Close()
                 End If
             End Sub
-        ' Checks from another thread, so that a check also runs while an answer waits on a dialog.
-        Using timer As New Threading.Timer(Sub() Window.BeginInvoke(check), Nothing, 100, 100)
+        ' Checks from another thread, so that a check also runs while an answer waits on a dialog;
+        ' one that comes after the window is gone is dropped.
+        Using timer As New Threading.Timer(Sub()
+                                               Try
+                                                   Window.BeginInvoke(check)
+                                               Catch ex As InvalidOperationException
+                                               End Try
+                                           End Sub, Nothing, 100, 100)
             Try
                 action()
             Finally
