@@ -67,6 +67,7 @@ Public Class LogsMainViewer
         If logs Is Nothing OrElse Not logs.Any Then
             Me.pnlContent.Controls.Clear()
             Me._stackControls.Clear()
+            Me.btnBack.Visible = False
             MessageBox.Show("Não existem registos.")
             Return
         End If

@@ -15,7 +15,7 @@ Public Class LogsViewer
 
     Private Sub LogsViewer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         StylesDefault.SetDataGridViewStyle(dg)
-        dg.SelectionMode = DataGridViewSelectionMode.FullColumnSelect
+        dg.SelectionMode = DataGridViewSelectionMode.FullRowSelect
     End Sub
 
     Public Sub Populate(ByVal tipoConsulta As RGPD_TipoConsulta, ByVal logs As List(Of RGPD_Log), _
@@ -59,7 +59,7 @@ Public Class LogsViewer
                               "Clique para consultar acessos a dados do Titular dos dados")
         If logs Is Nothing Then Return
         For Each log As RGPD_Log In logs
-            Dim entidade As String = If(_tipoConsulta = RGPD.RGPD_TipoConsulta.ByEntidade, log.EntidadeUtilizador.Nome, log.GetFirstEntidadeTitular.Nome)
+            Dim entidade As String = If(_tipoConsulta = RGPD.RGPD_TipoConsulta.ByEntidade, log.EntidadeUtilizador?.Nome, log.GetFirstEntidadeTitular?.Nome)
             ' Values follow the column order set in the designer; colDetalhes gets no value and
             ' shows the column image set in Populate.
             Dim index As Integer = dg.Rows.Add(entidade, log.Data.ToString("dd-MM-yyyy HH:mm:ss"), log.IP, log.Modulo, log.Vista)
@@ -86,7 +86,7 @@ Public Class LogsViewer
 
             ElseIf _tipoConsulta = RGPD_TipoConsulta.ByUtilizador Then
                 Dim entidade As RGPD_LOG_Entidade = log.GetFirstEntidadeTitular
-                _onSearchEntidade.Invoke(entidade, RGPD_TipoConsulta.ByEntidade)
+                If entidade IsNot Nothing Then _onSearchEntidade.Invoke(entidade, RGPD_TipoConsulta.ByEntidade)
             End If
 
         ElseIf colDetalhes.Index = e.ColumnIndex Then

@@ -2,8 +2,8 @@ Imports MembershipRolesProfiles.RGPD
 Imports Xunit
 
 ''' <summary>
-''' RGPD_Logger over the sample logs: Ana (BI 11111111) accessed Maria and João, then Maria;
-''' Rui accessed Maria last.
+''' RGPD_Logger over the sample logs: Ana (BI 11111111) accessed Maria and João, then João, and
+''' before that opened a listing with no data subject; Rui accessed Maria last.
 ''' </summary>
 Public Class LoggerTests
 
@@ -27,7 +27,7 @@ Public Class LoggerTests
     <Fact>
     Public Sub ByUserBI()
         Dim logs As List(Of RGPD_Log) = _logger.GetLogs(RGPD_TipoConsulta.ByUtilizador, _bi, "1111")
-        Assert.Equal({"Dados pessoais", "Morada"}, logs.Select(Function(l) l.Vista))
+        Assert.Equal({"Dados pessoais", "Morada", "Listagem"}, logs.Select(Function(l) l.Vista))
         Assert.Equal("João Titular - Bi: 22222222", logs(1).GetFirstEntidadeTitular().ToSimpleString())
     End Sub
 

@@ -59,6 +59,10 @@ Public Class ScreenTests
             Assert.Equal({"Rui Operador", "Ana Utilizadora"}, Column(host.View, 0))
             Assert.Equal({"03-01-2026 11:30:15", "10.0.0.4", "Tesouraria", "Dados bancários"},
                          host.View.dg.Rows(0).Cells.Cast(Of DataGridViewCell)().Skip(1).Take(4).Select(Function(c) CStr(c.Value)))
+            ' A click on a cell selects its log's row.
+            Dim cell As Drawing.Rectangle = host.View.dg.GetCellDisplayRectangle(2, 1, False)
+            Host.Raise(host.View.dg, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y + 2, 0))
+            Assert.True(host.View.dg.Rows(1).Selected)
         End Using
     End Sub
 
@@ -75,7 +79,9 @@ Public Class ScreenTests
                           End Sub)
             Assert.Equal("Registo de acessos a dados pelo utilizador Ana Utilizadora - Bi: 11111111", host.View.Label1.Text)
             Assert.Equal("Titular dos dados", host.View.colNome.HeaderText)
-            Assert.Equal({"Maria Exemplo Costa", "João Titular"}, Column(host.View, 0))
+            Assert.Equal({"Maria Exemplo Costa", "João Titular", Nothing}, Column(host.View, 0))
+            ' The log with no data subject has no name to open.
+            host.ClickCell(host.View.colNome, 2)
             Assert.False(host.Screen.btnBack.Visible)
         End Using
     End Sub

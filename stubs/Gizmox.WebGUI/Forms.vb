@@ -52,7 +52,7 @@ Namespace Forms
     End Enum
 
     Public Enum DataGridViewSelectionMode
-        FullColumnSelect = 2
+        FullRowSelect = 1
     End Enum
 
     Public Enum DataGridViewCellBorderStyle
