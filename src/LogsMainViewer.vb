@@ -113,7 +113,7 @@ Public Class LogsMainViewer
         Me.AddNextViewerToPanel()
     End Sub
 
-    Private Sub LogsSearcher_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub LogsMainViewer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         StylesDefault.SetButtonStyle(Me.btnConsultasA)
         StylesDefault.SetButtonStyle(Me.btnConsultasPor)
         StylesDefault.SetButtonStyle(Me.btnBack)
