@@ -95,7 +95,7 @@ Public Class StylesDefault
     Public Shared Sub SetLabelStyle(c As Label)
         c.TextAlign = ContentAlignment.MiddleRight
         c.Font = New Font("Trebuchet MS", 8.25, FontStyle.Regular, GraphicsUnit.Point, 0)
-        c.ForeColor = ColorTranslator.fromhtml("#878787")
+        c.ForeColor = ColorTranslator.FromHtml("#878787")
         c.BorderStyle = BorderStyle.None
     End Sub
 
