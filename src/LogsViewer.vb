@@ -44,8 +44,7 @@ Public Class LogsViewer
         End If
         ' The header describes the party from the first log only; it is left blank if that party
         ' is Nothing.
-        Dim print As String = If(e Is Nothing, "", e.ToSimpleString)
-        Label1.Text = txt & print
+        Label1.Text = txt & If(e Is Nothing, "", e.ToSimpleString)
 
     End Sub
 
